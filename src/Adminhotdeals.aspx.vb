@@ -1,0 +1,107 @@
+Imports System.Data.OleDb
+Imports System.Data
+
+Partial Public Class hotdeals
+    Inherits System.Web.UI.Page
+
+    Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        If Not IsPostBack Then
+            Dim constr As String = "Provider=Microsoft.Jet.OLedb.4.0; " + "Data Source=" + Server.MapPath("db/atlas.mdb") + " "
+            Dim con As OleDbConnection
+            Dim cmd As OleDbCommand
+            Dim da As OleDbDataAdapter
+            Dim ds As DataTable
+            con = New OleDbConnection()
+            con.ConnectionString = constr
+            con.Open()
+            cmd = New OleDbCommand()
+            cmd.Connection = con
+            cmd.CommandText = "select * from hotdeals"
+            da = New OleDbDataAdapter()
+            da.SelectCommand = cmd
+            ds = New DataTable()
+            da.Fill(ds)
+            Try
+                txtprice1.Text = ds.Rows(0).Item("price").ToString
+                txtprice2.Text = ds.Rows(1).Item("price").ToString
+                txtprice3.Text = ds.Rows(2).Item("price").ToString
+                txtprice4.Text = ds.Rows(3).Item("price").ToString
+                txtprice5.Text = ds.Rows(4).Item("price").ToString
+                txtprice6.Text = ds.Rows(5).Item("price").ToString
+                txtprice7.Text = ds.Rows(6).Item("price").ToString
+                txtprice8.Text = ds.Rows(7).Item("price").ToString
+                txtfrom1.Text = ds.Rows(0).Item("from").ToString
+                txtfrom2.Text = ds.Rows(1).Item("from").ToString
+                txtfrom3.Text = ds.Rows(2).Item("from").ToString
+                txtfrom4.Text = ds.Rows(3).Item("from").ToString
+                txtfrom5.Text = ds.Rows(4).Item("from").ToString
+                txtfrom6.Text = ds.Rows(5).Item("from").ToString
+                txtfrom7.Text = ds.Rows(6).Item("from").ToString
+                txtfrom8.Text = ds.Rows(7).Item("from").ToString
+                txtto1.Text = ds.Rows(0).Item("to").ToString
+                txtto2.Text = ds.Rows(1).Item("to").ToString
+                txtto3.Text = ds.Rows(2).Item("to").ToString
+                txtto4.Text = ds.Rows(3).Item("to").ToString
+                txtto5.Text = ds.Rows(4).Item("to").ToString
+                txtto6.Text = ds.Rows(5).Item("to").ToString
+                txtto7.Text = ds.Rows(6).Item("to").ToString
+                txtto8.Text = ds.Rows(7).Item("to").ToString
+            Catch ex As Exception
+
+            End Try
+        End If
+    End Sub
+
+    Protected Sub btnNews_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnNews.Click
+        Response.Redirect("Adminnewsletter.aspx")
+    End Sub
+
+    Protected Sub BTNLOGOUT_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BTNLOGOUT.Click
+        Session.RemoveAll()
+        Response.Redirect("admin.aspx")
+    End Sub
+
+    Private Sub SetDealCommand(ByVal cmd As OleDbCommand, ByVal fromText As String, ByVal toText As String, ByVal priceText As String, ByVal id As Integer)
+        cmd.CommandText = "update hotdeals set [from]=?, [to]=?, price=? where id=" & id
+        cmd.Parameters.Clear()
+        cmd.Parameters.AddWithValue("@from", fromText)
+        cmd.Parameters.AddWithValue("@to", toText)
+        cmd.Parameters.AddWithValue("@price", priceText)
+    End Sub
+
+    Protected Sub btnSubmit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSubmit.Click
+        Dim constr As String = "Provider=Microsoft.Jet.OLedb.4.0; " + "Data Source=" + Server.MapPath("db/atlas.mdb") + " "
+        Dim con As OleDbConnection
+        Dim cmd As OleDbCommand
+
+        con = New OleDbConnection()
+        con.ConnectionString = constr
+        con.Open()
+        cmd = New OleDbCommand()
+        cmd.Connection = con
+        Try
+
+            SetDealCommand(cmd, txtfrom1.Text.ToString, txtto1.Text, txtprice1.Text, 1)
+            cmd.ExecuteScalar()
+            SetDealCommand(cmd, txtfrom2.Text.ToString, txtto2.Text, txtprice2.Text, 2)
+            cmd.ExecuteScalar()
+            SetDealCommand(cmd, txtfrom3.Text.ToString, txtto3.Text, txtprice3.Text, 3)
+            cmd.ExecuteScalar()
+            SetDealCommand(cmd, txtfrom4.Text.ToString, txtto4.Text, txtprice4.Text, 4)
+            cmd.ExecuteScalar()
+            SetDealCommand(cmd, txtfrom5.Text.ToString, txtto5.Text, txtprice5.Text, 5)
+            cmd.ExecuteScalar()
+            SetDealCommand(cmd, txtfrom6.Text.ToString, txtto6.Text, txtprice6.Text, 6)
+            cmd.ExecuteScalar()
+            SetDealCommand(cmd, txtfrom7.Text.ToString, txtto7.Text, txtprice7.Text, 7)
+            cmd.ExecuteScalar()
+            SetDealCommand(cmd, txtfrom8.Text.ToString, txtto8.Text, txtprice8.Text, 8)
+            cmd.ExecuteScalar()
+
+        Catch ex As Exception
+
+        End Try
+        Label1.Text = "Updated......."
+    End Sub
+
+End Class
