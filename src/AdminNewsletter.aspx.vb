@@ -122,6 +122,6 @@ Partial Public Class AdminNewsletter
     End Sub
 
     Protected Sub btnupdate_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnupdate.Click
-        Response.Redirect("hotdeals.aspx")
+        Response.Redirect("Adminhotdeals.aspx")
     End Sub
 End Class

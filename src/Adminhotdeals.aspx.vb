@@ -53,7 +53,7 @@ Partial Public Class hotdeals
     End Sub
 
     Protected Sub btnNews_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnNews.Click
-        Response.Redirect("Adminnewsletter.aspx")
+        Response.Redirect("AdminNewsletter.aspx")
     End Sub
 
     Protected Sub BTNLOGOUT_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BTNLOGOUT.Click
