@@ -11,5 +11,5 @@ dotnet test tests/Tests.vbproj --logger "console;verbosity=normal" 2>&1 | tee ru
 kill $site; wait $site
 passed=$(grep -oP 'Passed: +\K[0-9]+' run/tests.log | tail -1)
 failed=$(grep -oP 'Failed: +\K[0-9]+' run/tests.log | tail -1)
-echo "${passed:-0} passed, ${failed:-0} failed"
-[ -n "$passed" ] && [ "${failed:-1}" = 0 ]
+echo "${passed:-0} passed, ${failed:=0} failed"
+[ -n "$passed" ] && [ "$failed" = 0 ]
