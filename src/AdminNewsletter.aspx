@@ -12,6 +12,9 @@
 <EditItemTemplate><asp:TextBox ID="txtname" runat="server" Text='<%# Eval("name") %>' /></EditItemTemplate>
 </asp:TemplateField>
 <asp:TemplateField HeaderText="Email">
+<%-- lnkupdate holds the row's id for RowUpdating and RowDeleting. The grid's commands come from the
+     CommandField, whose links carry the row index: Mono's GridView takes a button's non-empty
+     CommandArgument as the row index. --%>
 <ItemTemplate><asp:Literal runat="server" Mode="Encode" Text='<%# Eval("email") %>' />
 <asp:LinkButton ID="lnkupdate" runat="server" Visible="false" CommandArgument='<%# Eval("id") %>' /></ItemTemplate>
 <EditItemTemplate><asp:TextBox ID="txtemail" runat="server" Text='<%# Eval("email") %>' />
