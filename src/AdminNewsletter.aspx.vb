@@ -67,6 +67,7 @@ Partial Public Class AdminNewsletter
         Dim dt As New DataTable
         da.SelectCommand = comm
         da.Fill(dt)
+        conn.Close()
 
         grvhotdeals.DataSource = dt
         grvhotdeals.DataBind()

@@ -5,6 +5,9 @@ Partial Public Class hotdeals
     Inherits System.Web.UI.Page
 
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        If Session("Userid") Is Nothing Then
+            Response.Redirect("admin.aspx")
+        End If
         If Not IsPostBack Then
             Dim constr As String = "Provider=Microsoft.Jet.OLedb.4.0; " + "Data Source=" + Server.MapPath("db/atlas.mdb") + " "
             Dim con As OleDbConnection
@@ -21,6 +24,10 @@ Partial Public Class hotdeals
             da.SelectCommand = cmd
             ds = New DataTable()
             da.Fill(ds)
+            con.Close()
+            For i As Integer = ds.Rows.Count() To 7
+                ds.Rows.Add()
+            Next
             Try
                 txtprice1.Text = ds.Rows(0).Item("price").ToString
                 txtprice2.Text = ds.Rows(1).Item("price").ToString
@@ -97,11 +104,11 @@ Partial Public Class hotdeals
             cmd.ExecuteScalar()
             SetDealCommand(cmd, txtfrom8.Text.ToString, txtto8.Text, txtprice8.Text, 8)
             cmd.ExecuteScalar()
-
+            Label1.Text = "Updated......."
         Catch ex As Exception
-
+            Label1.Text = ex.Message
         End Try
-        Label1.Text = "Updated......."
+        con.Close()
     End Sub
 
 End Class

@@ -73,6 +73,7 @@ Partial Class admin
                         If myDataReader("Passcode").ToString <> "" Then
 
                             Session("Userid") = txt_UserName.Text
+                            myConnection.Close()
                             Response.Redirect("AdminNewsletter.aspx")
 
                         End If

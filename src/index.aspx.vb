@@ -46,8 +46,12 @@ Partial Class index
         dt = New DataTable
         da.SelectCommand = cmd
         da.Fill(dt)
-        ' An empty table leaves every label unchanged; otherwise rows 0 to 7 are all read.
+        objConn.Close()
+        ' An empty table leaves every label unchanged; otherwise the slots past its last row stay empty.
         If (dt.Rows.Count() > 0) Then
+            For i As Integer = dt.Rows.Count() To 7
+                dt.Rows.Add()
+            Next
 
             from1.Text = dt.Rows(0)("from").ToString
             to1.Text = dt.Rows(0)("to").ToString

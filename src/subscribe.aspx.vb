@@ -42,9 +42,11 @@ Partial Class data
                 Else
                     ' An identical name and email already on the list ends the request here, so no
                     ' duplicate row is inserted.
+                    conn.Close()
                     Response.Redirect("index.aspx?rec=a")
                 End If
                 cmd.ExecuteScalar()
+                conn.Close()
                 Response.Redirect("subscribe.html")
             Else
                 cmd.CommandText = "select id from newsletter where name=? and email=?"
@@ -60,9 +62,14 @@ Partial Class data
                         cmd.ExecuteNonQuery()
                     Catch ex As Exception
                         Response.Write(ex.Message)
+                        Return
+                    Finally
+                        conn.Close()
                     End Try
                     Response.Redirect("unsubscribe.html")
                 Else
+                    dr.Close()
+                    conn.Close()
                     Response.Redirect("index.aspx?rec=d")
                 End If
             End If

@@ -43,6 +43,12 @@ Public Class Browser
         Return output.Split(ControlChars.Lf, StringSplitOptions.RemoveEmptyEntries)
     End Function
 
+    ''' <summary>Counts the handles that the site's Mono process holds open on its database.</summary>
+    Public Shared Function DatabaseHandles() As Integer
+        Dim site = Diagnostics.Process.GetProcessesByName("mono").Single(Function(p) File.ReadAllText($"/proc/{p.Id}/cmdline").Contains("fastcgi-mono-server4.exe"))
+        Return Directory.GetFiles($"/proc/{site.Id}/fd").Count(Function(fd) New FileInfo(fd).LinkTarget = Path.Combine(Repo, "src/db/atlas.mdb"))
+    End Function
+
     Public Shared Function MailLog() As String
         Return File.ReadAllText(Path.Combine(Repo, "run/mail.log"))
     End Function

@@ -44,6 +44,24 @@ Public Class SiteTests
             Dim cells = rows(i - 1).Split("|"c)
             Assert.Contains($"<span id=""from{i}"">{cells(0)}</span></td><td><span id=""to{i}"">{cells(1)}</span></td><td><span id=""lblprice{i}"">{cells(2)}</span>", b.Page)
         Next
+        Assert.Equal(0, Browser.DatabaseHandles())
+    End Sub
+
+    <Fact>
+    Public Sub FewerThanEightHotDealsFillTheSlotsTheyHave()
+        Browser.Sql("create table kept as select * from hotdeals where id = 8; delete from hotdeals where id = 8")
+        Try
+            Dim seventh = Browser.Sql("select [from] from hotdeals where id = 7").Single()
+            Dim home As New Browser
+            Assert.Equal(HttpStatusCode.OK, home.Open("index.aspx").StatusCode)
+            Assert.Contains($"<span id=""from7"">{seventh}</span>", home.Page)
+            Assert.Contains("<span id=""from8""></span>", home.Page)
+            Dim b = LoggedIn()
+            b.Open("Adminhotdeals.aspx")
+            Assert.Contains($"value=""{seventh}"" name=""txtfrom7""", b.Page)
+        Finally
+            Browser.Sql("insert into hotdeals select * from kept; drop table kept")
+        End Try
     End Sub
 
     <Fact>
@@ -52,6 +70,7 @@ Public Class SiteTests
         Assert.Equal("/subscribe.html", Newsletter(b, name, "A"))
         Assert.Equal("/index.aspx?rec=a", Newsletter(b, name, "A"))
         Assert.Single(Browser.Sql($"select id from newsletter where name = '{name}' and email = '{name}@example.com'"))
+        Assert.Equal(0, Browser.DatabaseHandles())
         b.Open("index.aspx?rec=a")
         Assert.Contains("<script language='javascript'> status();</script>", b.Page)
     End Sub
@@ -65,6 +84,7 @@ Public Class SiteTests
         Assert.Equal(second, Browser.Sql($"select id from newsletter where name = '{name}'"))
         Assert.Equal("/unsubscribe.html", Newsletter(b, name, "D"))
         Assert.Equal("/index.aspx?rec=d", Newsletter(b, name, "D"))
+        Assert.Equal(0, Browser.DatabaseHandles())
         b.Open("index.aspx?rec=d")
         Assert.Contains("<script language='javascript'> status1();</script>", b.Page)
     End Sub
@@ -141,6 +161,7 @@ Public Class SiteTests
         b.PostBack((EventTarget, "grvhotdeals"), ("__EVENTARGUMENT", $"Delete${row(renamed)}"))
         Assert.Empty(Browser.Sql($"select id from newsletter where name = '{renamed}'"))
         Assert.DoesNotContain(renamed, b.Page)
+        Assert.Equal(0, Browser.DatabaseHandles())
         Assert.Equal("/Adminhotdeals.aspx", Browser.RedirectOf(b.PostBack((EventTarget, "btnupdate"))))
     End Sub
 
@@ -157,16 +178,27 @@ Public Class SiteTests
         Next
 
         Dim stamp = Unique("")
-        Dim fields = Enumerable.Range(1, 8).SelectMany(Function(i) {($"txtfrom{i}", $"From{i} {stamp}"), ($"txtto{i}", $"To{i}"), ($"txtprice{i}", $"${i}00")})
-        b.PostBack(fields.Append(("btnSubmit", "Update")).ToArray())
+        Dim submit = Function(s As String) b.PostBack(Enumerable.Range(1, 8).SelectMany(Function(i) {($"txtfrom{i}", $"From{i} {s}"), ($"txtto{i}", $"To{i}"), ($"txtprice{i}", $"${i}00")}).Append(("btnSubmit", "Update")).ToArray())
+        submit(stamp)
         Assert.Contains("Updated.......", b.Page)
         Assert.Equal(Enumerable.Range(1, 8).Select(Function(i) $"{i}|From{i} {stamp}|To{i}|${i}00"), Browser.Sql("select id, [from], [to], price from hotdeals order by id"))
         Dim home As New Browser
         home.Open("index.aspx")
         Assert.Contains($"<span id=""from8"">From8 {stamp}</span>", home.Page)
 
+        ' A row that the database refuses shows its error, not "Updated".
+        Browser.Sql("create trigger refuse before update on hotdeals when new.id = 5 begin select raise(abort, 'price refused'); end")
+        submit(Unique(""))
+        Browser.Sql("drop trigger refuse")
+        Assert.Contains("price refused", b.Page)
+        Assert.DoesNotContain("Updated.......", b.Page)
+        Assert.Equal(0, Browser.DatabaseHandles())
+
         Assert.Equal("/AdminNewsletter.aspx", Browser.RedirectOf(b.PostBack((EventTarget, "btnNews"))))
         Assert.Equal("/admin.aspx", Browser.RedirectOf(b.PostBack((EventTarget, "BTNLOGOUT"))))
         Assert.Equal("/admin.aspx", Browser.RedirectOf(b.Open("AdminNewsletter.aspx")))
+        Assert.Equal("/admin.aspx", Browser.RedirectOf(b.Open("Adminhotdeals.aspx")))
+        Assert.Equal("/admin.aspx", Browser.RedirectOf(submit("Anon")))
+        Assert.Empty(Browser.Sql("select id from hotdeals where [from] like '% Anon'"))
     End Sub
 End Class
