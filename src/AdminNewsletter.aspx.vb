@@ -16,7 +16,7 @@ Partial Public Class AdminNewsletter
     Protected Sub grvhotdeals_RowUpdating(ByVal sender As Object, ByVal e As System.Web.UI.WebControls.GridViewUpdateEventArgs) Handles grvhotdeals.RowUpdating
 
         Dim id As String = CType(grvhotdeals.Rows(e.RowIndex).Cells(1).FindControl("lnkupdate"), LinkButton).CommandArgument
-        Dim connString As String = ("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & (Server.MapPath("db/atlas.mdb") + ""))
+        Dim connString As String = ("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Server.MapPath("db/atlas.mdb"))
 
         Dim conn As New OleDbConnection
         conn.ConnectionString = connString
@@ -38,7 +38,7 @@ Partial Public Class AdminNewsletter
     End Sub
     Protected Sub grvhotdeals_RowDeleting(ByVal sender As Object, ByVal e As System.Web.UI.WebControls.GridViewDeleteEventArgs) Handles grvhotdeals.RowDeleting
         Dim id As String = CType(grvhotdeals.Rows(e.RowIndex).Cells(1).FindControl("lnkupdate"), LinkButton).CommandArgument
-        Dim connString As String = ("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & (Server.MapPath("db/atlas.mdb") + ""))
+        Dim connString As String = ("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Server.MapPath("db/atlas.mdb"))
         Dim conn As New OleDbConnection
         conn.ConnectionString = connString
         conn.Open()
@@ -54,7 +54,7 @@ Partial Public Class AdminNewsletter
         FillGrid()
     End Sub
     Sub FillGrid()
-        Dim connString As String = ("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & (Server.MapPath("db/atlas.mdb") + ""))
+        Dim connString As String = ("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Server.MapPath("db/atlas.mdb"))
 
         Dim conn As New OleDbConnection
         conn.ConnectionString = connString
@@ -104,7 +104,7 @@ Partial Public Class AdminNewsletter
     Protected Sub lnkdelete_Click(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Dim id As String = CType(sender, LinkButton).CommandArgument
-        Dim connString As String = ("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & (Server.MapPath("db/atlas.mdb") + ""))
+        Dim connString As String = ("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Server.MapPath("db/atlas.mdb"))
 
         Dim conn As New OleDbConnection
         conn.ConnectionString = connString

@@ -88,21 +88,21 @@ Partial Public Class hotdeals
         cmd.Connection = con
         Try
 
-            SetDealCommand(cmd, txtfrom1.Text.ToString, txtto1.Text, txtprice1.Text, 1)
+            SetDealCommand(cmd, txtfrom1.Text, txtto1.Text, txtprice1.Text, 1)
             cmd.ExecuteScalar()
-            SetDealCommand(cmd, txtfrom2.Text.ToString, txtto2.Text, txtprice2.Text, 2)
+            SetDealCommand(cmd, txtfrom2.Text, txtto2.Text, txtprice2.Text, 2)
             cmd.ExecuteScalar()
-            SetDealCommand(cmd, txtfrom3.Text.ToString, txtto3.Text, txtprice3.Text, 3)
+            SetDealCommand(cmd, txtfrom3.Text, txtto3.Text, txtprice3.Text, 3)
             cmd.ExecuteScalar()
-            SetDealCommand(cmd, txtfrom4.Text.ToString, txtto4.Text, txtprice4.Text, 4)
+            SetDealCommand(cmd, txtfrom4.Text, txtto4.Text, txtprice4.Text, 4)
             cmd.ExecuteScalar()
-            SetDealCommand(cmd, txtfrom5.Text.ToString, txtto5.Text, txtprice5.Text, 5)
+            SetDealCommand(cmd, txtfrom5.Text, txtto5.Text, txtprice5.Text, 5)
             cmd.ExecuteScalar()
-            SetDealCommand(cmd, txtfrom6.Text.ToString, txtto6.Text, txtprice6.Text, 6)
+            SetDealCommand(cmd, txtfrom6.Text, txtto6.Text, txtprice6.Text, 6)
             cmd.ExecuteScalar()
-            SetDealCommand(cmd, txtfrom7.Text.ToString, txtto7.Text, txtprice7.Text, 7)
+            SetDealCommand(cmd, txtfrom7.Text, txtto7.Text, txtprice7.Text, 7)
             cmd.ExecuteScalar()
-            SetDealCommand(cmd, txtfrom8.Text.ToString, txtto8.Text, txtprice8.Text, 8)
+            SetDealCommand(cmd, txtfrom8.Text, txtto8.Text, txtprice8.Text, 8)
             cmd.ExecuteScalar()
             Label1.Text = "Updated......."
         Catch ex As Exception

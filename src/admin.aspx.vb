@@ -11,7 +11,7 @@ Partial Class admin
             ' Connection String Access
             '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
             Dim strConnString As String
-            strConnString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Server.MapPath("db/atlas.mdb") + ""
+            strConnString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Server.MapPath("db/atlas.mdb")
 
 
             '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''

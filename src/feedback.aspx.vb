@@ -24,38 +24,38 @@ Partial Class feedback1
         body = body & " <tr><td width='25%' bgcolor='#F8F8F8' class='gogo1'>Name :</td>"
         ' Every value is trimmed and HTML-encoded because the body is sent as HTML, so visitor
         ' text shows as text instead of markup.
-        body = body & " <td width='75%' bgcolor='#F8F8F8' class='gogo'>" & HttpUtility.HtmlEncode(Trim(name.Value.ToString)) & "</td></tr>"
+        body = body & " <td width='75%' bgcolor='#F8F8F8' class='gogo'>" & HttpUtility.HtmlEncode(Trim(name.Value)) & "</td></tr>"
         body = body & " <tr><td width='25%' bgcolor='#F8F8F8' class='gogo1'>Company Name :</td>"
-        body = body & " <td width='75%' bgcolor='#F8F8F8' class='gogo'>" & HttpUtility.HtmlEncode(Trim(txtcompany.Value.ToString)) & "</td></tr>"
+        body = body & " <td width='75%' bgcolor='#F8F8F8' class='gogo'>" & HttpUtility.HtmlEncode(Trim(txtcompany.Value)) & "</td></tr>"
 
 
         body = body & "<tr><td width='25%' class='gogo1'>Address :</td>"
-        body = body & " <td width='75%' class='gogo'>" & HttpUtility.HtmlEncode(Trim(txtAddress.Value.ToString)) & "</td></tr>"
+        body = body & " <td width='75%' class='gogo'>" & HttpUtility.HtmlEncode(Trim(txtAddress.Value)) & "</td></tr>"
 
         body = body & "<tr><td width='25%' bgcolor='#F8F8F8' class='gogo1'>City :</td>"
-        body = body & "   <td width='75%' bgcolor='#F8F8F8' class='gogo'>" & HttpUtility.HtmlEncode(Trim(txtCity.Value.ToString)) & "</td></tr>"
+        body = body & "   <td width='75%' bgcolor='#F8F8F8' class='gogo'>" & HttpUtility.HtmlEncode(Trim(txtCity.Value)) & "</td></tr>"
 
         body = body & " <tr><td width='25%' class='gogo1'>State :</td>"
-        body = body & " <td width='75%' class='gogo'>" & HttpUtility.HtmlEncode(Trim(txtstate.Value.ToString)) & "</td></tr>"
+        body = body & " <td width='75%' class='gogo'>" & HttpUtility.HtmlEncode(Trim(txtstate.Value)) & "</td></tr>"
 
         body = body & "<tr><td width='25%' bgcolor='#F8F8F8' class='gogo1'>Phone :</td>"
-        body = body & " <td width='75%' bgcolor='#F8F8F8' class='gogo'>" & HttpUtility.HtmlEncode(Trim(txtPhone.Value.ToString)) & "</td></tr>"
+        body = body & " <td width='75%' bgcolor='#F8F8F8' class='gogo'>" & HttpUtility.HtmlEncode(Trim(txtPhone.Value)) & "</td></tr>"
 
         body = body & "<tr><td width='25%' class='gogo1'>Mobile :</td>"
-        body = body & "<td width='75%' class='gogo'>" & HttpUtility.HtmlEncode(Trim(txtMobile.Value.ToString)) & "</td></tr>"
+        body = body & "<td width='75%' class='gogo'>" & HttpUtility.HtmlEncode(Trim(txtMobile.Value)) & "</td></tr>"
 
         body = body & "  <tr><td width='25%' bgcolor='#F8F8F8' class='gogo1'>Fax :</td>"
-        body = body & "<td width='75%' bgcolor='#F8F8F8' class='gogo'>" & HttpUtility.HtmlEncode(Trim(txtFax.Value.ToString)) & "</td></tr>"
+        body = body & "<td width='75%' bgcolor='#F8F8F8' class='gogo'>" & HttpUtility.HtmlEncode(Trim(txtFax.Value)) & "</td></tr>"
 
         body = body & "<tr><td width='25%' class='gogo1'>Email :</td>"
-        body = body & " <td width='75%' class='gogo'>" & HttpUtility.HtmlEncode(Trim(txtemail.Value.ToString)) & "</td></tr>"
+        body = body & " <td width='75%' class='gogo'>" & HttpUtility.HtmlEncode(Trim(txtemail.Value)) & "</td></tr>"
 
         ' The Query row is filled from textarea and the Comments row below it from txtQuery.
         body = body & "<tr><td width='25%' bgcolor='#F8F8F8' class='gogo1'>Query :</td>"
-        body = body & "<td width='75%' bgcolor='#F8F8F8' class='gogo'>" & HttpUtility.HtmlEncode(Trim(textarea.Value.ToString)) & "</td></tr>"
+        body = body & "<td width='75%' bgcolor='#F8F8F8' class='gogo'>" & HttpUtility.HtmlEncode(Trim(textarea.Value)) & "</td></tr>"
 
         body = body & "<tr><td width='25%' class='gogo1'>Comments :</td>"
-        body = body & "<td width='75%' class='gogo' >" & HttpUtility.HtmlEncode(Trim(txtQuery.Value.ToString)) & "</td></tr>"
+        body = body & "<td width='75%' class='gogo' >" & HttpUtility.HtmlEncode(Trim(txtQuery.Value)) & "</td></tr>"
         body = body & "</table></body></html>"
         Try
             Dim smtpMail As New System.Net.Mail.SmtpClient()
@@ -65,7 +65,7 @@ Partial Class feedback1
             mm.To.Add("agent@harborjourneys.example")
             ' The visitor's own address is the sender, and MailAddress throws on an empty or
             ' malformed value, so no mail goes out and the Catch writes the message.
-            mm.From = New System.Net.Mail.MailAddress(Trim(txtemail.Value.ToString))
+            mm.From = New System.Net.Mail.MailAddress(Trim(txtemail.Value))
             mm.Subject = "Feedback Query"
             mm.IsBodyHtml = True
             mm.Body = body

@@ -31,7 +31,7 @@ Partial Class index
     ''' </summary>
     Sub GetAllHotDeals()
         ' MapPath resolves db/atlas.mdb relative to this page's folder.
-        Dim strConn As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Server.MapPath("db/atlas.mdb") & ""
+        Dim strConn As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Server.MapPath("db/atlas.mdb")
         Dim objConn As OleDb.OleDbConnection = New OleDb.OleDbConnection(strConn)
         objConn.Open()
 

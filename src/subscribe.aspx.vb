@@ -22,7 +22,7 @@ Partial Class data
             Dim sel As String
             sel = Request("change")
             Dim connstr As String
-            connstr = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + Server.MapPath("db/atlas.mdb") + ""
+            connstr = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + Server.MapPath("db/atlas.mdb")
             Dim conn As OleDbConnection
             conn = New OleDbConnection(connstr)
             conn.Open()
