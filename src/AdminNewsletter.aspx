@@ -5,7 +5,7 @@
 <body>
 <form id="form1" runat="server">
 <p><asp:LinkButton ID="btnupdate" runat="server" Text="Hot deals" /> | <asp:LinkButton ID="BTNLOGOUT" runat="server" Text="Log out" /></p>
-<asp:GridView ID="grvhotdeals" runat="server" AutoGenerateColumns="false">
+<asp:GridView ID="grvnewsletter" runat="server" AutoGenerateColumns="false">
 <Columns>
 <asp:TemplateField HeaderText="Name">
 <ItemTemplate><asp:Literal runat="server" Mode="Encode" Text='<%# Eval("name") %>' /></ItemTemplate>

@@ -28,13 +28,13 @@ Partial Public Class AdminNewsletter
     Protected WithEvents btnupdate As Global.System.Web.UI.WebControls.LinkButton
 
     '''<summary>
-    '''grvhotdeals control.
+    '''grvnewsletter control.
     '''</summary>
     '''<remarks>
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents grvhotdeals As Global.System.Web.UI.WebControls.GridView
+    Protected WithEvents grvnewsletter As Global.System.Web.UI.WebControls.GridView
 
     '''<summary>
     '''form1 control.

@@ -5,17 +5,17 @@ Imports System.Web.UI.WebControls
 Partial Public Class AdminNewsletter
     Inherits System.Web.UI.Page
 
-    Protected Sub grvhotdeals_RowEditing(ByVal sender As Object, ByVal e As System.Web.UI.WebControls.GridViewEditEventArgs) Handles grvhotdeals.RowEditing
+    Protected Sub grvnewsletter_RowEditing(ByVal sender As Object, ByVal e As System.Web.UI.WebControls.GridViewEditEventArgs) Handles grvnewsletter.RowEditing
 
-        grvhotdeals.EditIndex = e.NewEditIndex
+        grvnewsletter.EditIndex = e.NewEditIndex
 
         FillGrid()
-        grvhotdeals.DataBind()
+        grvnewsletter.DataBind()
     End Sub
 
-    Protected Sub grvhotdeals_RowUpdating(ByVal sender As Object, ByVal e As System.Web.UI.WebControls.GridViewUpdateEventArgs) Handles grvhotdeals.RowUpdating
+    Protected Sub grvnewsletter_RowUpdating(ByVal sender As Object, ByVal e As System.Web.UI.WebControls.GridViewUpdateEventArgs) Handles grvnewsletter.RowUpdating
 
-        Dim id As String = CType(grvhotdeals.Rows(e.RowIndex).Cells(1).FindControl("lnkupdate"), LinkButton).CommandArgument
+        Dim id As String = CType(grvnewsletter.Rows(e.RowIndex).Cells(1).FindControl("lnkupdate"), LinkButton).CommandArgument
         Dim connString As String = ("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Server.MapPath("db/atlas.mdb"))
 
         Dim conn As New OleDbConnection
@@ -23,21 +23,21 @@ Partial Public Class AdminNewsletter
         conn.Open()
         Dim comm As New OleDbCommand
         comm.CommandText = "update newsletter set email=?,name=? where id=? "
-        comm.Parameters.AddWithValue("@email", CType(grvhotdeals.Rows(e.RowIndex).Cells(1).FindControl("txtemail"), TextBox).Text)
-        comm.Parameters.AddWithValue("@name", CType(grvhotdeals.Rows(e.RowIndex).Cells(0).FindControl("txtname"), TextBox).Text)
+        comm.Parameters.AddWithValue("@email", CType(grvnewsletter.Rows(e.RowIndex).Cells(1).FindControl("txtemail"), TextBox).Text)
+        comm.Parameters.AddWithValue("@name", CType(grvnewsletter.Rows(e.RowIndex).Cells(0).FindControl("txtname"), TextBox).Text)
         comm.Parameters.AddWithValue("@id", id)
         comm.Connection = conn
         comm.ExecuteScalar()
         conn.Close()
-        grvhotdeals.EditIndex = -1
-        grvhotdeals.DataSourceID = ""
-        grvhotdeals.DataBind()
+        grvnewsletter.EditIndex = -1
+        grvnewsletter.DataSourceID = ""
+        grvnewsletter.DataBind()
         FillGrid()
 
 
     End Sub
-    Protected Sub grvhotdeals_RowDeleting(ByVal sender As Object, ByVal e As System.Web.UI.WebControls.GridViewDeleteEventArgs) Handles grvhotdeals.RowDeleting
-        Dim id As String = CType(grvhotdeals.Rows(e.RowIndex).Cells(1).FindControl("lnkupdate"), LinkButton).CommandArgument
+    Protected Sub grvnewsletter_RowDeleting(ByVal sender As Object, ByVal e As System.Web.UI.WebControls.GridViewDeleteEventArgs) Handles grvnewsletter.RowDeleting
+        Dim id As String = CType(grvnewsletter.Rows(e.RowIndex).Cells(1).FindControl("lnkupdate"), LinkButton).CommandArgument
         Dim connString As String = ("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Server.MapPath("db/atlas.mdb"))
         Dim conn As New OleDbConnection
         conn.ConnectionString = connString
@@ -48,9 +48,9 @@ Partial Public Class AdminNewsletter
         comm.Connection = conn
         comm.ExecuteScalar()
         conn.Close()
-        grvhotdeals.EditIndex = -1
-        grvhotdeals.DataSourceID = ""
-        grvhotdeals.DataBind()
+        grvnewsletter.EditIndex = -1
+        grvnewsletter.DataSourceID = ""
+        grvnewsletter.DataBind()
         FillGrid()
     End Sub
     Sub FillGrid()
@@ -69,8 +69,8 @@ Partial Public Class AdminNewsletter
         da.Fill(dt)
         conn.Close()
 
-        grvhotdeals.DataSource = dt
-        grvhotdeals.DataBind()
+        grvnewsletter.DataSource = dt
+        grvnewsletter.DataBind()
     End Sub
 
     Protected Sub BTNLOGOUT_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BTNLOGOUT.Click
@@ -96,8 +96,8 @@ Partial Public Class AdminNewsletter
         End If
     End Sub
 
-    Protected Sub grvhotdeals_RowCancelingEdit(ByVal sender As Object, ByVal e As System.Web.UI.WebControls.GridViewCancelEditEventArgs) Handles grvhotdeals.RowCancelingEdit
-        grvhotdeals.EditIndex = -1
+    Protected Sub grvnewsletter_RowCancelingEdit(ByVal sender As Object, ByVal e As System.Web.UI.WebControls.GridViewCancelEditEventArgs) Handles grvnewsletter.RowCancelingEdit
+        grvnewsletter.EditIndex = -1
         FillGrid()
     End Sub
 

@@ -124,7 +124,7 @@ Public Class SiteTests
         Dim b As New Browser
         Assert.Equal("/admin.aspx", Browser.RedirectOf(b.Open("AdminNewsletter.aspx")))
         b = LoggedIn()
-        Assert.Contains("id=""grvhotdeals""", b.Page)
+        Assert.Contains("id=""grvnewsletter""", b.Page)
         Assert.Equal("/admin.aspx", Browser.RedirectOf(b.PostBack((EventTarget, "BTNLOGOUT"))))
         Assert.Equal("/admin.aspx", Browser.RedirectOf(b.Open("AdminNewsletter.aspx")))
     End Sub
@@ -144,21 +144,21 @@ Public Class SiteTests
         Dim name = Unique("Ed"), renamed = Unique("Ella")
         Browser.Sql($"insert into newsletter (name, email) values ('{name}', '{name}@example.com')")
         Dim b = LoggedIn()
-        Dim row = Function(shown As String) b.Page.Substring(b.Page.IndexOf("id=""grvhotdeals""")).Split("<tr>").Skip(2).ToList().FindIndex(Function(r) r.Contains($">{shown}<"))
+        Dim row = Function(shown As String) b.Page.Substring(b.Page.IndexOf("id=""grvnewsletter""")).Split("<tr>").Skip(2).ToList().FindIndex(Function(r) r.Contains($">{shown}<"))
 
-        b.PostBack((EventTarget, "grvhotdeals"), ("__EVENTARGUMENT", $"Edit${row(name)}"))
+        b.PostBack((EventTarget, "grvnewsletter"), ("__EVENTARGUMENT", $"Edit${row(name)}"))
         Dim box = Regex.Match(b.Page, "name=""([^""]+\$)txtname""").Groups(1).Value
         Dim update = Regex.Match(b.Page, "__doPostBack\(&#39;([^&]+)&#39;,&#39;&#39;\)"">Update<").Groups(1).Value
         b.PostBack((EventTarget, update), (box & "txtname", renamed), (box & "txtemail", renamed & "@example.com"))
         Assert.Equal({$"{renamed}|{renamed}@example.com"}, Browser.Sql($"select name, email from newsletter where name in ('{name}', '{renamed}')"))
 
         Dim index = row(renamed)
-        b.PostBack((EventTarget, "grvhotdeals"), ("__EVENTARGUMENT", $"Edit${index}"))
-        b.PostBack((EventTarget, "grvhotdeals"), ("__EVENTARGUMENT", $"Cancel${index}"))
+        b.PostBack((EventTarget, "grvnewsletter"), ("__EVENTARGUMENT", $"Edit${index}"))
+        b.PostBack((EventTarget, "grvnewsletter"), ("__EVENTARGUMENT", $"Cancel${index}"))
         Assert.DoesNotContain("txtname", b.Page)
         Assert.Contains($">{renamed}<", b.Page)
 
-        b.PostBack((EventTarget, "grvhotdeals"), ("__EVENTARGUMENT", $"Delete${row(renamed)}"))
+        b.PostBack((EventTarget, "grvnewsletter"), ("__EVENTARGUMENT", $"Delete${row(renamed)}"))
         Assert.Empty(Browser.Sql($"select id from newsletter where name = '{renamed}'"))
         Assert.DoesNotContain(renamed, b.Page)
         Assert.Equal(0, Browser.DatabaseHandles())
