@@ -14,8 +14,8 @@
 <p>Mobile <input type="text" id="txtMobile" runat="server" /></p>
 <p>Fax <input type="text" id="txtFax" runat="server" /></p>
 <p>Email <input type="text" id="txtemail" runat="server" /></p>
-<p>Query <textarea id="textarea" runat="server"></textarea></p>
-<p>Comments <textarea id="txtQuery" runat="server"></textarea></p>
+<p>Query <textarea id="txtQuery" runat="server"></textarea></p>
+<p>Comments <textarea id="txtComments" runat="server"></textarea></p>
 <asp:Button ID="btn" runat="server" Text="Send" />
 </form>
 </body>

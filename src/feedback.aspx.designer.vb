@@ -82,15 +82,6 @@ Partial Public Class feedback1
     Protected WithEvents txtemail As Global.System.Web.UI.HtmlControls.HtmlInputText
 
     '''<summary>
-    '''textarea control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents textarea As Global.System.Web.UI.HtmlControls.HtmlTextArea
-
-    '''<summary>
     '''txtQuery control.
     '''</summary>
     '''<remarks>
@@ -98,6 +89,15 @@ Partial Public Class feedback1
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
     Protected WithEvents txtQuery As Global.System.Web.UI.HtmlControls.HtmlTextArea
+
+    '''<summary>
+    '''txtComments control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents txtComments As Global.System.Web.UI.HtmlControls.HtmlTextArea
 
     '''<summary>
     '''btn control.

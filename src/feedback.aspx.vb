@@ -50,12 +50,11 @@ Partial Class feedback1
         body = body & "<tr><td width='25%' class='gogo1'>Email :</td>"
         body = body & " <td width='75%' class='gogo'>" & HttpUtility.HtmlEncode(Trim(txtemail.Value)) & "</td></tr>"
 
-        ' The Query row is filled from textarea and the Comments row below it from txtQuery.
         body = body & "<tr><td width='25%' bgcolor='#F8F8F8' class='gogo1'>Query :</td>"
-        body = body & "<td width='75%' bgcolor='#F8F8F8' class='gogo'>" & HttpUtility.HtmlEncode(Trim(textarea.Value)) & "</td></tr>"
+        body = body & "<td width='75%' bgcolor='#F8F8F8' class='gogo'>" & HttpUtility.HtmlEncode(Trim(txtQuery.Value)) & "</td></tr>"
 
         body = body & "<tr><td width='25%' class='gogo1'>Comments :</td>"
-        body = body & "<td width='75%' class='gogo' >" & HttpUtility.HtmlEncode(Trim(txtQuery.Value)) & "</td></tr>"
+        body = body & "<td width='75%' class='gogo' >" & HttpUtility.HtmlEncode(Trim(txtComments.Value)) & "</td></tr>"
         body = body & "</table></body></html>"
         Try
             Dim smtpMail As New System.Net.Mail.SmtpClient()

@@ -95,7 +95,7 @@ Public Class SiteTests
         b.Open("feedback.aspx")
         Dim sent = b.PostBack(("name", $" {name} <b>Lee</b> "), ("txtcompany", "Acme"), ("txtAddress", "1 Main St"), ("txtCity", "Boston"),
                               ("txtstate", "MA"), ("txtPhone", "555-0100"), ("txtMobile", "555-0101"), ("txtFax", "555-0102"),
-                              ("txtemail", $" {name}@example.com "), ("textarea", "When is the Lisbon deal?"), ("txtQuery", "Thanks"), ("btn", "Send"))
+                              ("txtemail", $" {name}@example.com "), ("txtQuery", "When is the Lisbon deal?"), ("txtComments", "Thanks"), ("btn", "Send"))
         Assert.Equal("/Thank.html", Browser.RedirectOf(sent))
         Dim mail = Browser.MailLog().Split("MESSAGE FOLLOWS").Single(Function(m) m.Contains(name))
         Assert.Contains($"From: {name}@example.com", mail)
