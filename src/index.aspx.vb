@@ -13,13 +13,13 @@ Partial Class index
         If (Request("rec") = "a") Then
             ' The control is appended after the page's existing controls, so the script renders at
             ' the end of the page output.
-            Dim dv3 As New HtmlGenericControl
-            dv3.InnerHtml = "<script language='javascript'> status();</script>"
-            Me.Page.Controls.Add(dv3)
+            Dim statusScript As New HtmlGenericControl
+            statusScript.InnerHtml = "<script language='javascript'> status();</script>"
+            Me.Page.Controls.Add(statusScript)
         ElseIf (Request("rec") = "d") Then
-            Dim dv3 As New HtmlGenericControl
-            dv3.InnerHtml = "<script language='javascript'> status1();</script>"
-            Me.Page.Controls.Add(dv3)
+            Dim statusScript As New HtmlGenericControl
+            statusScript.InnerHtml = "<script language='javascript'> status1();</script>"
+            Me.Page.Controls.Add(statusScript)
         End If
         GetAllHotDeals()
 
