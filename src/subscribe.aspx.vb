@@ -35,9 +35,9 @@ Partial Class data
             cmd.Parameters.AddWithValue("@email", If(email, String.Empty))
             If sel = "A" Then
                 cmd.CommandText = "select count(*) from newsletter where name=? and email=?"
-                Dim count1 As Integer
-                count1 = CInt(cmd.ExecuteScalar())
-                If count1 = 0 Then
+                Dim count As Integer
+                count = CInt(cmd.ExecuteScalar())
+                If count = 0 Then
                     cmd.CommandText = "insert into newsletter (name,email) values(?,?)"
                 Else
                     ' An identical name and email already on the list ends the request here, so no
