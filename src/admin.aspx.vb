@@ -23,8 +23,8 @@ Partial Class admin
             '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
             ' Declare Reader
             '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
-            Dim myViewCommand As OleDbCommand
-            Dim myViewCommand1 As OleDbCommand
+            Dim myPasscodeCommand As OleDbCommand
+            Dim myUserNameCommand As OleDbCommand
             Dim myDataReader As OleDbDataReader
             Dim sqlString As String
 
@@ -36,13 +36,13 @@ Partial Class admin
             '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
             ' Initialize Command Object
             '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
-            myViewCommand1 = New OleDbCommand(sqlString, myConnection)
-            myViewCommand1.Parameters.AddWithValue("@UserName", txt_UserName.Text)
+            myUserNameCommand = New OleDbCommand(sqlString, myConnection)
+            myUserNameCommand.Parameters.AddWithValue("@UserName", txt_UserName.Text)
 
             '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
             ' Execute Sql Command & Fill Reader
             '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
-            myDataReader = myViewCommand1.ExecuteReader()
+            myDataReader = myUserNameCommand.ExecuteReader()
 
 
             If myDataReader.Read Then
@@ -58,14 +58,14 @@ Partial Class admin
                     '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
                     ' Initialize Command Object
                     '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
-                    myViewCommand = New OleDbCommand(sqlString, myConnection)
-                    myViewCommand.Parameters.AddWithValue("@UserName", txt_UserName.Text)
-                    myViewCommand.Parameters.AddWithValue("@Passcode", txt_Password.Text)
+                    myPasscodeCommand = New OleDbCommand(sqlString, myConnection)
+                    myPasscodeCommand.Parameters.AddWithValue("@UserName", txt_UserName.Text)
+                    myPasscodeCommand.Parameters.AddWithValue("@Passcode", txt_Password.Text)
 
                     '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
                     ' Execute Sql Command & Fill Reader
                     '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
-                    myDataReader = myViewCommand.ExecuteReader()
+                    myDataReader = myPasscodeCommand.ExecuteReader()
 
 
                     If myDataReader.Read Then
