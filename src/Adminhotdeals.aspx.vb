@@ -13,7 +13,7 @@ Partial Public Class hotdeals
             Dim con As OleDbConnection
             Dim cmd As OleDbCommand
             Dim da As OleDbDataAdapter
-            Dim ds As DataTable
+            Dim dt As DataTable
             con = New OleDbConnection()
             con.ConnectionString = constr
             con.Open()
@@ -22,37 +22,37 @@ Partial Public Class hotdeals
             cmd.CommandText = "select * from hotdeals"
             da = New OleDbDataAdapter()
             da.SelectCommand = cmd
-            ds = New DataTable()
-            da.Fill(ds)
+            dt = New DataTable()
+            da.Fill(dt)
             con.Close()
-            For i As Integer = ds.Rows.Count() To 7
-                ds.Rows.Add()
+            For i As Integer = dt.Rows.Count() To 7
+                dt.Rows.Add()
             Next
             Try
-                txtprice1.Text = ds.Rows(0).Item("price").ToString
-                txtprice2.Text = ds.Rows(1).Item("price").ToString
-                txtprice3.Text = ds.Rows(2).Item("price").ToString
-                txtprice4.Text = ds.Rows(3).Item("price").ToString
-                txtprice5.Text = ds.Rows(4).Item("price").ToString
-                txtprice6.Text = ds.Rows(5).Item("price").ToString
-                txtprice7.Text = ds.Rows(6).Item("price").ToString
-                txtprice8.Text = ds.Rows(7).Item("price").ToString
-                txtfrom1.Text = ds.Rows(0).Item("from").ToString
-                txtfrom2.Text = ds.Rows(1).Item("from").ToString
-                txtfrom3.Text = ds.Rows(2).Item("from").ToString
-                txtfrom4.Text = ds.Rows(3).Item("from").ToString
-                txtfrom5.Text = ds.Rows(4).Item("from").ToString
-                txtfrom6.Text = ds.Rows(5).Item("from").ToString
-                txtfrom7.Text = ds.Rows(6).Item("from").ToString
-                txtfrom8.Text = ds.Rows(7).Item("from").ToString
-                txtto1.Text = ds.Rows(0).Item("to").ToString
-                txtto2.Text = ds.Rows(1).Item("to").ToString
-                txtto3.Text = ds.Rows(2).Item("to").ToString
-                txtto4.Text = ds.Rows(3).Item("to").ToString
-                txtto5.Text = ds.Rows(4).Item("to").ToString
-                txtto6.Text = ds.Rows(5).Item("to").ToString
-                txtto7.Text = ds.Rows(6).Item("to").ToString
-                txtto8.Text = ds.Rows(7).Item("to").ToString
+                txtprice1.Text = dt.Rows(0).Item("price").ToString
+                txtprice2.Text = dt.Rows(1).Item("price").ToString
+                txtprice3.Text = dt.Rows(2).Item("price").ToString
+                txtprice4.Text = dt.Rows(3).Item("price").ToString
+                txtprice5.Text = dt.Rows(4).Item("price").ToString
+                txtprice6.Text = dt.Rows(5).Item("price").ToString
+                txtprice7.Text = dt.Rows(6).Item("price").ToString
+                txtprice8.Text = dt.Rows(7).Item("price").ToString
+                txtfrom1.Text = dt.Rows(0).Item("from").ToString
+                txtfrom2.Text = dt.Rows(1).Item("from").ToString
+                txtfrom3.Text = dt.Rows(2).Item("from").ToString
+                txtfrom4.Text = dt.Rows(3).Item("from").ToString
+                txtfrom5.Text = dt.Rows(4).Item("from").ToString
+                txtfrom6.Text = dt.Rows(5).Item("from").ToString
+                txtfrom7.Text = dt.Rows(6).Item("from").ToString
+                txtfrom8.Text = dt.Rows(7).Item("from").ToString
+                txtto1.Text = dt.Rows(0).Item("to").ToString
+                txtto2.Text = dt.Rows(1).Item("to").ToString
+                txtto3.Text = dt.Rows(2).Item("to").ToString
+                txtto4.Text = dt.Rows(3).Item("to").ToString
+                txtto5.Text = dt.Rows(4).Item("to").ToString
+                txtto6.Text = dt.Rows(5).Item("to").ToString
+                txtto7.Text = dt.Rows(6).Item("to").ToString
+                txtto8.Text = dt.Rows(7).Item("to").ToString
             Catch ex As Exception
 
             End Try
